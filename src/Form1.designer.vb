@@ -1,0 +1,65 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents bStop As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtRead As System.Windows.Forms.Label
+    Friend WithEvents btnToCSV As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnClear As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents chkEnableLogging As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents lblWiFi2 As System.Windows.Forms.Label
+    Friend WithEvents lblStatus As System.Windows.Forms.Label
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents WiFiUEGOModuleToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OneChannelUEGOToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PanelControl3 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents lblWiFi1 As System.Windows.Forms.Label
+    Friend WithEvents lblInline1 As System.Windows.Forms.Label
+    Friend WithEvents PanelControl2 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents GaugeControl3 As DevExpress.XtraGauges.Win.GaugeControl
+    Friend WithEvents StateIndicatorGauge2 As DevExpress.XtraGauges.Win.Gauges.State.StateIndicatorGauge
+    Private WithEvents StateIndicatorComponent2 As DevExpress.XtraGauges.Win.Gauges.State.StateIndicatorComponent
+    Friend WithEvents GaugeControl2 As DevExpress.XtraGauges.Win.GaugeControl
+    Friend WithEvents StateIndicatorGauge1 As DevExpress.XtraGauges.Win.Gauges.State.StateIndicatorGauge
+    Private WithEvents StateIndicatorComponent1 As DevExpress.XtraGauges.Win.Gauges.State.StateIndicatorComponent
+    Friend WithEvents lblStatus2 As System.Windows.Forms.Label
+    Friend WithEvents lblStatus1 As System.Windows.Forms.Label
+    Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents GaugeControl1 As DevExpress.XtraGauges.Win.GaugeControl
+    Friend WithEvents LinearGauge3 As DevExpress.XtraGauges.Win.Gauges.Linear.LinearGauge
+    Private WithEvents LinearScaleBackgroundLayerComponent5 As DevExpress.XtraGauges.Win.Gauges.Linear.LinearScaleBackgroundLayerComponent
+    Private WithEvents LinearScaleComponent6 As DevExpress.XtraGauges.Win.Gauges.Linear.LinearScaleComponent
+    Private WithEvents LinearScaleLevelComponent5 As DevExpress.XtraGauges.Win.Gauges.Linear.LinearScaleLevelComponent
+    Friend WithEvents ddTC2 As System.Windows.Forms.ComboBox
+    Friend WithEvents ddTC1 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents gTCDigital2 As DevExpress.XtraGauges.Win.GaugeControl
+    Friend WithEvents DigitalGauge3 As DevExpress.XtraGauges.Win.Gauges.Digital.DigitalGauge
+    Private WithEvents DigitalBackgroundLayerComponent3 As DevExpress.XtraGauges.Win.Gauges.Digital.DigitalBackgroundLayerComponent
+    Friend WithEvents gTCDigital1 As DevExpress.XtraGauges.Win.GaugeControl
+    Friend WithEvents DigitalGauge2 As DevExpress.XtraGauges.Win.Gauges.Digital.DigitalGauge
+    Private WithEvents DigitalBackgroundLayerComponent4 As DevExpress.XtraGauges.Win.Gauges.Digital.DigitalBackgroundLayerComponent
+    Friend WithEvents gTCAnalog1 As DevExpress.XtraGauges.Win.GaugeControl
+    Friend WithEvents LinearGauge1 As DevExpress.XtraGauges.Win.Gauges.Linear.LinearGauge
+    Private WithEvents LinearScaleBackgroundLayerComponent3 As DevExpress.XtraGauges.Win.Gauges.Linear.LinearScaleBackgroundLayerComponent
+    Private WithEvents LinearScaleComponent5 As DevExpress.XtraGauges.Win.Gauges.Linear.LinearScaleComponent
+    Private WithEvents LinearScaleLevelComponent3 As DevExpress.XtraGauges.Win.Gauges.Linear.LinearScaleLevelComponent
+    Friend WithEvents ddFuel As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents gUEGOAnalog As DevExpress.XtraGauges.Win.GaugeControl
+    Friend WithEvents CircularGauge1 As DevExpress.XtraGauges.Win.Gauges.Circular.CircularGauge
+    Private WithEvents ArcScaleBackgroundLayerComponent2 As DevExpress.XtraGauges.Win.Gauges.Circular.ArcScaleBackgroundLayerComponent
+    Private WithEvents ArcScaleComponent3 As DevExpress.XtraGauges.Win.Gauges.Circular.ArcScaleComponent
+    Private WithEvents ArcScaleNeedleComponent2 As DevExpress.XtraGauges.Win.Gauges.Circular.ArcScaleNeedleComponent
+    Friend WithEvents gUEGODigital As DevExpress.XtraGauges.Win.GaugeControl
+    Friend WithEvents DigitalGauge1 As DevExpress.XtraGauges.Win.Gauges.Digital.DigitalGauge
+    Private WithEvents DigitalBackgroundLayerComponent1 As DevExpress.XtraGauges.Win.Gauges.Digital.DigitalBackgroundLayerComponent
+    Friend WithEvents HelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+
+End Class
