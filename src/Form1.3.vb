@@ -413,7 +413,7 @@ Partial Public Class Form1
 
                 For Each strTemp In parts
 
-                    CType(mFrame.Parameters(I), SerialNET.CParameter).RawString = strTemp
+                    CType(mFrame.Parameters(I), CParameter).RawString = strTemp
                     I += 1
 
                 Next
@@ -431,11 +431,11 @@ Partial Public Class Form1
 
                         ' Inline passes fields 1 and 2 as raw text because they carry status
                         ' words. WiFi passes all three as parsed values.
-                        UpdateGauges(CType(mFrame.Parameters(0), SerialNET.CParameter).Value, CType(mFrame.Parameters(1), SerialNET.CParameter).RawString, CType(mFrame.Parameters(2), SerialNET.CParameter).RawString)
+                        UpdateGauges(CType(mFrame.Parameters(0), CParameter).Value, CType(mFrame.Parameters(1), CParameter).RawString, CType(mFrame.Parameters(2), CParameter).RawString)
 
                     Case Is = "WiFi"
 
-                        UpdateGauges(CType(mFrame.Parameters(0), SerialNET.CParameter).Value, CType(mFrame.Parameters(1), SerialNET.CParameter).Value, CType(mFrame.Parameters(2), SerialNET.CParameter).Value)
+                        UpdateGauges(CType(mFrame.Parameters(0), CParameter).Value, CType(mFrame.Parameters(1), CParameter).Value, CType(mFrame.Parameters(2), CParameter).Value)
 
                 End Select
 
