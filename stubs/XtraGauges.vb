@@ -27,8 +27,16 @@ Namespace DevExpress.XtraGauges.Win.Gauges
 
         Private m_Owner As Control
 
+        ' The parts that a gauge holds, painted with it.
+        Friend Overridable Function Parts() As IEnumerable(Of GaugePart)
+            Return {}
+        End Function
+
         Friend Overridable Sub Paint(ByVal owner As Control, ByVal g As Graphics)
             m_Owner = owner
+            For Each part As GaugePart In Parts()
+                part.Paint(owner, g)
+            Next
         End Sub
 
         Protected Sub Changed()
@@ -42,12 +50,9 @@ Namespace DevExpress.XtraGauges.Win.Gauges
 
         Public ReadOnly Property Scales As New List(Of ScaleComponent)
 
-        Friend Overrides Sub Paint(ByVal owner As Control, ByVal g As Graphics)
-            MyBase.Paint(owner, g)
-            For Each s As ScaleComponent In Scales
-                s.Paint(owner, g)
-            Next
-        End Sub
+        Friend Overrides Function Parts() As IEnumerable(Of GaugePart)
+            Return Scales
+        End Function
 
     End Class
 
@@ -178,12 +183,9 @@ Namespace DevExpress.XtraGauges.Win.Gauges.State
 
         Public ReadOnly Property Indicators As New List(Of StateIndicatorComponent)
 
-        Friend Overrides Sub Paint(ByVal owner As Control, ByVal g As Graphics)
-            MyBase.Paint(owner, g)
-            For Each indicator As StateIndicatorComponent In Indicators
-                indicator.Paint(owner, g)
-            Next
-        End Sub
+        Friend Overrides Function Parts() As IEnumerable(Of GaugePart)
+            Return Indicators
+        End Function
 
     End Class
 
