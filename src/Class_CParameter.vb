@@ -50,8 +50,7 @@ Public Property Value() As Single
          End If
          Return m_Value
       Catch ex As Exception
-         m_RawString = "0"
-         m_Value = CSng(m_RawString)
+         m_Value = 0.0
          Return m_Value
       End Try
    End Get
