@@ -382,9 +382,9 @@ Partial Public Class Form1
 
         Else
 
-            ' The received text still ends with the end-trigger characters. The length string is
-            ' converted to a number implicitly, then 2 is subtracted before it is shown.
-            lblRxFrameLength.Text = Data.Length.ToString - 2
+            ' The received text still ends with the end-trigger characters, so gNumberSyncBytes is
+            ' subtracted from its length before it is shown.
+            lblRxFrameLength.Text = Data.Length - gNumberSyncBytes
 
             Select Case My.Settings.ActiveModule
 
@@ -403,10 +403,10 @@ Partial Public Class Form1
 
             End Select
 
-            ' Exactly three fields are required, because CreateFrame defines exactly three
+            ' Exactly gFrameLength fields are required, because CreateFrame defines that many
             ' parameters and the loop below fills them by position. Any other count drops the line
             ' without updating the gauges.
-            If parts.Length = 3 Then
+            If parts.Length = gFrameLength Then
 
                 I = 0
                 mFrame = CreateFrame()
