@@ -21,8 +21,7 @@ Public Class CDataFrames
     End Enum
 
     Public Sub ToCSV(ByVal strFileName As String, Optional ByVal eDelimiter As Delimiter = Delimiter.Comma)
-        Dim ObjDef As CDataFrame = New CDataFrame()
-        Dim obj As Object
+        Dim objFrame As CDataFrame
         Dim Pm As CParameter
         Dim fTime As Single
         Dim strDelimiter As String
@@ -53,12 +52,10 @@ Public Class CDataFrames
 
             strLine = ""
 
-            For Each obj In Me
-                ObjDef = CType(obj, CDataFrame)
-
+            For Each objFrame In Me
                 ' Time is the row index 0, 1, 2, not a clock reading.
                 strLine = fTime.ToString & strDelimiter
-                For Each Pm In ObjDef.Parameters
+                For Each Pm In objFrame.Parameters
                     strLine = strLine & Pm.RawString & strDelimiter
                 Next Pm
 
