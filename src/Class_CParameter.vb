@@ -55,7 +55,7 @@ Public Property Value() As Single
       End Try
    End Get
    Set(ByVal Value As Single)
-      m_Value = CSng(Value)
+      m_Value = Value
    End Set
 End Property
 
