@@ -43,7 +43,6 @@ Partial Public Class Form1
         chkEnableLogging.Checked = False
         txtRead.Text = 0
 
-        m_DataFrames = Nothing
         m_DataFrames = New CDataFrames
 
         My.Settings.ActiveModule = "Inline"
@@ -76,7 +75,6 @@ Partial Public Class Form1
 
         txtRead.Text = 0
 
-        m_DataFrames = Nothing
         m_DataFrames = New CDataFrames
 
         My.Settings.ActiveModule = "WiFi"
@@ -245,8 +243,6 @@ Partial Public Class Form1
     Private Sub btnToCSV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnToCSV.Click
 
         ' ToCSV writes every frame logged since the last clear or module change.
-        Dim MyDelimiter As CDataFrames.Delimiter = CDataFrames.Delimiter.Comma
-
         With Me.SaveFileDialog1
 
             .FileName = "data.csv"
@@ -256,7 +252,7 @@ Partial Public Class Form1
 
         End With
 
-        m_DataFrames.ToCSV(SaveFileDialog1.FileName, MyDelimiter)
+        m_DataFrames.ToCSV(SaveFileDialog1.FileName, CDataFrames.Delimiter.Comma)
 
     End Sub
 
@@ -264,7 +260,6 @@ Partial Public Class Form1
 
         txtRead.Text = 0
 
-        m_DataFrames = Nothing
         m_DataFrames = New CDataFrames
 
     End Sub
@@ -489,7 +484,7 @@ Partial Public Class Form1
                 mWorkingDisplay = ArcScaleComponent3.MinValue
             End If
         End If
-        ArcScaleComponent3.Value = CSng(mWorkingDisplay)
+        ArcScaleComponent3.Value = mWorkingDisplay
 
         ' Plain lambda is shown with three decimals, and a ratio for any other fuel with two.
         If My.Settings.Fuel = "Lambda" Then
@@ -602,8 +597,6 @@ Partial Public Class Form1
 
     Private Sub ConfigureDropDowns()
 
-        Dim appSettings As My.MySettings
-
         UpdateComDropdown()
 
         ddBaudRate.Items.Add("1200")
@@ -623,16 +616,12 @@ Partial Public Class Form1
         ddTC1.DropDownStyle = ComboBoxStyle.DropDownList
         ddTC2.DropDownStyle = ComboBoxStyle.DropDownList
 
-        appSettings = My.Settings
-
         ' The setting must use the "COM" plus number form built in UpdateComDropdown. A value not
         ' in the list leaves no selection.
-        ddPort.SelectedItem = appSettings.COMPort
-        ddFuel.SelectedItem = appSettings.Fuel
-        ddTC1.SelectedItem = appSettings.TC1
-        ddTC2.SelectedItem = appSettings.TC2
-
-        appSettings = Nothing
+        ddPort.SelectedItem = My.Settings.COMPort
+        ddFuel.SelectedItem = My.Settings.Fuel
+        ddTC1.SelectedItem = My.Settings.TC1
+        ddTC2.SelectedItem = My.Settings.TC2
 
         SetGaugeScales(Displays.TC1)
         SetGaugeScales(Displays.TC2)
@@ -661,39 +650,26 @@ Partial Public Class Form1
             ' separately, which is why ConfigureDropDowns calls the TC1 and TC2 cases itself.
             Case Is = Displays.UEGO, Displays.All
 
-                Dim mConversionFactor As Single
-
                 Select Case My.Settings.Fuel
 
                     Case Is = "Gasoline"
-                        mConversionFactor = 14.7
-
                         ' The bounds for each fuel also clamp the displayed value in UpdateGauges.
                         ArcScaleComponent3.MinValue = 9
                         ArcScaleComponent3.MaxValue = 18
 
                     Case Is = "Lambda"
-                        mConversionFactor = 1
-
                         ArcScaleComponent3.MinValue = 0.5
                         ArcScaleComponent3.MaxValue = 2.0
 
                     Case Is = "Ethanol"
-                        mConversionFactor = 9
-
-
                         ArcScaleComponent3.MinValue = 5
                         ArcScaleComponent3.MaxValue = 12.5
 
                     Case Is = "Methanol"
-                        mConversionFactor = 6.4
-
                         ArcScaleComponent3.MinValue = 3.2
                         ArcScaleComponent3.MaxValue = 9
 
                     Case Is = "CNG"
-                        mConversionFactor = 17.2
-
                         ArcScaleComponent3.MinValue = 9.5
                         ArcScaleComponent3.MaxValue = 23.5
 
